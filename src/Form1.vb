@@ -6,7 +6,7 @@ Public Class Form1
         Dim fs As FileStream
         Dim fs_size As Long
 
-        ' SX + XS and SY + YS must stay within 320 and 200, or indexing throws.
+        ' SX + XS and SY + YS must stay within 320 and 200, so larger pictures are refused.
         Dim A_RED(0 To 320, 0 To 200), A_GRN(0 To 320, 0 To 200), A_BLU(0 To 320, 0 To 200) As Byte
         Dim COUNT, CODE As Byte
         Dim CCC As UInt16
@@ -53,7 +53,7 @@ Public Class Form1
             Dim SX, SY As UInt16
             Dim CMPS As Byte
             Dim PAL(0 To 7) As Byte
-            Dim CC As Byte
+            Dim CC As UInt16
             fs = New FileStream(afile, FileMode.Open, FileAccess.Read)
             Dim ff(fs.Length - 1) As Byte
             fs.Read(ff, 0, ff.Length)
@@ -112,6 +112,10 @@ Public Class Form1
                 txtColor.Text = "Monochome"
             Else
                 txtColor.Text = "COLOR"
+            End If
+            If (SX > CMAXX) Or (SY > CMAXY) Then
+                MsgBox("Picture too large X:" & SX & " Y:" & SY)
+                Return
             End If
 
             ' This centres the image in 320 × 200. Example: SX = 256 gives XS = 160 - 128 = 32.
@@ -193,6 +197,7 @@ Public Class Form1
             pen1.Dispose()
             G.Dispose()
             fd.Dispose()
+            If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
             PictureBox1.Image = BITMAP
         End If
     End Sub

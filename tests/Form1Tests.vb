@@ -88,6 +88,10 @@ Public Class Form1Tests
                 Next
             Next
             Assert.Equal(0, Pixel(form, 155, 99).A)
+            ' A palette entry of 255 runs 256 pixels, a whole 256 × 1 plane.
+            Assert.Null(OpenFile(form, Write("RUN.PRC", Picture("P_3", 256, 1, 1, {255, 0, 0, 0, 0, 0, 0}, 0, {&H21, &H22, &H23}))))
+            Assert.Equal(Color.FromArgb(8, 16, 24), Pixel(form, 32, 100))
+            Assert.Equal(Color.FromArgb(8, 16, 24), Pixel(form, 287, 100))
         End Using
     End Sub
 
@@ -111,7 +115,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub RefusesShortFilesAndFilesWithoutTheMark()
+    Public Sub RefusesShortFilesFilesWithoutTheMarkAndTooLargePictures()
         Using form As New Form1()
             form.Show()
             For Each name In Boxes
@@ -122,6 +126,8 @@ Public Class Form1Tests
                 Assert.Equal("No PRCGS Header File", OpenFile(form, Write("MARK.PRC", Picture(mark, 1, 1, 0, New Byte(6) {}, 1, {31}))))
             Next
             Assert.All(Boxes, Sub(name) Assert.Equal("kept", form.Controls(name).Text))
+            Assert.Equal("Picture too large X:640 Y:200", OpenFile(form, Write("WIDE.PRC", Picture("P_3", 640, 200, 0, New Byte(6) {}, 1, {31}))))
+            Assert.Equal("Picture too large X:320 Y:400", OpenFile(form, Write("TALL.PRC", Picture("P_3", 320, 400, 0, New Byte(6) {}, 1, {31}))))
         End Using
     End Sub
 
