@@ -17,12 +17,10 @@ Public Class Form1
         Dim HSX, HSY As UInt16
         Dim BITMAP As New Bitmap(PictureBox1.Width, PictureBox1.Height)
         Dim CLR As Byte
-        Dim CBIT As ULong
 
 
         Dim G As Graphics = Graphics.FromImage(BITMAP)
         Dim pen1 As Pen = New Pen(Drawing.Color.Black, 1)
-        Dim C_PAL As Byte()
         Dim clnum As Byte
         Dim afile As String
         Dim fd = New OpenFileDialog()
@@ -124,15 +122,11 @@ Public Class Form1
             ' Pixel data starts right after the 128-byte header.
             BBB = 128UL
             clnum = 0
-            BBB = 128UL
             X = 0
             Y = 0
             COUNT = 0
-            ' C_PAL refers to the same array as ff.
-            C_PAL = ff
-            CBIT = 0
             Do While BBB < fs_size
-                COUNT = C_PAL(BBB)
+                COUNT = ff(BBB)
                 ' The top three bits of each byte pick a run code and the low five bits hold the
                 ' colour level. Example: &HA5 (165) gives CODE 5 and level 5.
                 CODE = Int(COUNT / 32) And 7
@@ -165,7 +159,6 @@ Public Class Form1
                             A_BLU(X, Y) = (CCC * 8)
                         End If
                     End If
-                    CBIT = CBIT + 1
                     X = X + 1
                     If X >= SX Then
                         X = 0
@@ -187,7 +180,7 @@ Public Class Form1
             For HSY = 0 To SY - 1
                 For HSX = 0 To SX - 1
 
-                    pen1.Color = Drawing.Color.FromArgb((A_RED(HSX, HSY)), A_GRN(HSX, HSY), A_BLU(HSX, HSY))
+                    pen1.Color = Drawing.Color.FromArgb(A_RED(HSX, HSY), A_GRN(HSX, HSY), A_BLU(HSX, HSY))
                     ' A 1 × 1 outline covers a 2 × 2 pixel block, so each cell is filled at double
                     ' size.
                     G.DrawRectangle(pen1, (HSX + XS) * BITX, (HSY + YS) * BITX, 1, 1)
