@@ -8,9 +8,9 @@ Public Class Form1
 
         ' SX + XS and SY + YS must stay within 320 and 200, so larger pictures are refused.
         Dim A_RED(0 To 320, 0 To 200), A_GRN(0 To 320, 0 To 200), A_BLU(0 To 320, 0 To 200) As Byte
-        Dim COUNT, CODE As Byte
-        Dim CCC As UInt16
-        Dim BBB As ULong
+        Dim RUNBYTE, CODE As Byte
+        Dim LEVEL As UInt16
+        Dim POS As ULong
         Dim CMAXX As UInt16 = 320
         Dim CMAXY As UInt16 = 200
         Dim X, Y As UInt16
@@ -53,15 +53,15 @@ Public Class Form1
             Dim PAL(0 To 7) As Byte
             Dim CC As UInt16
             fs = New FileStream(afile, FileMode.Open, FileAccess.Read)
-            Dim ff(fs.Length - 1) As Byte
-            fs.Read(ff, 0, ff.Length)
+            Dim fdata(fs.Length - 1) As Byte
+            fs.Read(fdata, 0, fdata.Length)
             fs_size = fs.Length
             fs.Close()
             If (fs_size <= 128) Then
                 MsgBox("No data FileSize:" & fs_size)
                 Return
             End If
-            If (ff(0) <> &H50) Or (ff(1) <> &H5F) Or (ff(2) <> &H33) Then
+            If (fdata(0) <> &H50) Or (fdata(1) <> &H5F) Or (fdata(2) <> &H33) Then
                 MsgBox("No PRCGS Header File")
                 Return
             End If
@@ -69,43 +69,43 @@ Public Class Form1
             ' Text fields are fixed width: 16 bytes from offset 5, then four 8-byte fields. Trim
             ' removes the padding.
             For COPY = 0UL To 15UL
-                ComStr = ComStr & Chr(ff(COPY + 5))
+                ComStr = ComStr & Chr(fdata(COPY + 5))
             Next
             txtCOMP.Text = Trim(ComStr)
             ProgStr = ""
             For COPY = 0UL To 7UL
-                ProgStr = ProgStr & Chr(ff(COPY + 21))
+                ProgStr = ProgStr & Chr(fdata(COPY + 21))
             Next
             txtPROG.Text = Trim(ProgStr)
 
             ProdStr = ""
             For COPY = 0UL To 7UL
-                ProdStr = ProdStr & Chr(ff(COPY + 29))
+                ProdStr = ProdStr & Chr(fdata(COPY + 29))
             Next
             txtPROD.Text = Trim(ProdStr)
             DateStr = ""
             For COPY = 0UL To 7UL
-                DateStr = DateStr & Chr(ff(COPY + 37))
+                DateStr = DateStr & Chr(fdata(COPY + 37))
             Next
             txtDate.Text = Trim(DateStr)
             TimeStr = ""
             For COPY = 0UL To 7UL
-                TimeStr = TimeStr & Chr(ff(COPY + 45))
+                TimeStr = TimeStr & Chr(fdata(COPY + 45))
             Next
             txtTime.Text = Trim(TimeStr)
             ' Width and height are stored high byte first. Example: bytes 01 40 give 320.
-            SX = ff(53) * 256 + ff(54)
-            SY = ff(55) * 256 + ff(56)
+            SX = fdata(53) * 256 + fdata(54)
+            SY = fdata(55) * 256 + fdata(56)
             txtXY.Text = Trim("X:" & SX & " Y:" & SY)
-            If (ff(57) = 0) Then
+            If (fdata(57) = 0) Then
                 txtCompress.Text = "NO Compress"
             Else
                 txtCompress.Text = "Compressed"
             End If
             For COPY = 0UL To 7UL
-                PAL(COPY) = ff(COPY + 58)
+                PAL(COPY) = fdata(COPY + 58)
             Next
-            CLR = ff(65)
+            CLR = fdata(65)
             If (CLR = 1) Then
                 txtColor.Text = "Monochome"
             Else
@@ -120,17 +120,17 @@ Public Class Form1
             XS = CMAXX / 2 - SX / 2
             YS = CMAXY / 2 - SY / 2
             ' Pixel data starts right after the 128-byte header.
-            BBB = 128UL
+            POS = 128UL
             clnum = 0
             X = 0
             Y = 0
-            COUNT = 0
-            Do While BBB < fs_size
-                COUNT = ff(BBB)
+            RUNBYTE = 0
+            Do While POS < fs_size
+                RUNBYTE = fdata(POS)
                 ' The top three bits of each byte pick a run code and the low five bits hold the
                 ' colour level. Example: &HA5 (165) gives CODE 5 and level 5.
-                CODE = Int(COUNT / 32) And 7
-                CCC = COUNT And &H1F   'Mod 32
+                CODE = Int(RUNBYTE / 32) And 7
+                LEVEL = RUNBYTE And &H1F   'Mod 32
                 If CODE = 0 Then
                     CMPS = 0
                 Else
@@ -143,20 +143,20 @@ Public Class Form1
                 Do While True
                     If CLR = 1 Then
                         ' Levels 0 to 31 scale to 0 to 248, so the result always fits in a Byte.
-                        A_RED(X, Y) = (CCC * 8)
-                        A_GRN(X, Y) = (CCC * 8)
-                        A_BLU(X, Y) = (CCC * 8)
+                        A_RED(X, Y) = (LEVEL * 8)
+                        A_GRN(X, Y) = (LEVEL * 8)
+                        A_BLU(X, Y) = (LEVEL * 8)
                     Else
                         ' In colour mode the planes arrive as red, then green, then blue, and
                         ' clnum moves on after each full SX × SY plane.
                         If (clnum = 0) Then
-                            A_RED(X, Y) = (CCC * 8)
+                            A_RED(X, Y) = (LEVEL * 8)
                         End If
                         If (clnum = 1) Then
-                            A_GRN(X, Y) = (CCC * 8)
+                            A_GRN(X, Y) = (LEVEL * 8)
                         End If
                         If (clnum = 2) Then
-                            A_BLU(X, Y) = (CCC * 8)
+                            A_BLU(X, Y) = (LEVEL * 8)
                         End If
                     End If
                     X = X + 1
@@ -175,7 +175,7 @@ Public Class Form1
                     End If
                 Loop
 
-                BBB = BBB + 1
+                POS = POS + 1
             Loop
             For HSY = 0 To SY - 1
                 For HSX = 0 To SX - 1
